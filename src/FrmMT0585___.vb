@@ -193,12 +193,12 @@ Public Class FrmMT0585_変更
             If CType(ActiveControl.Tag, Integer) >= 2 Then
                 gtxtC(CType(ActiveControl.Tag, Integer) - 1).Focus()
             Else
-                gtxtC(74).Focus()
+                gtxtC(11).Focus()
             End If
             '
         ElseIf e.KeyCode = System.Windows.Forms.Keys.Down Then
 
-            If CType(ActiveControl.Tag, Integer) < 74 Then
+            If CType(ActiveControl.Tag, Integer) < 11 Then
                 gtxtC(CType(ActiveControl.Tag, Integer) + 1).Focus()
             Else
                 gtxtC(2).Focus()
@@ -569,7 +569,7 @@ Public Class FrmMT0585_変更
                     'ファイル指定なしの場合
                 Else
                     '指定されたファイルがそのファイルと一致するかチェック?
-                    intR = .FileName.LastIndexOf("\")
+                    intR = .FileName.LastIndexOf(System.IO.Path.DirectorySeparatorChar)
                     strOutFileName = .FileName.Substring(intR + 1)
                     ' Like compares both sides upper-cased, so the extension and prefix match
                     ' regardless of case. The * in the pattern matches any run of characters.
@@ -582,7 +582,7 @@ Public Class FrmMT0585_変更
                         ' returning 3.
                         strOutFileName = "MT0585_" & .FileName.Substring(intR + 1)
                     End If
-                    ' The path keeps its trailing backslash, so the file name can be appended
+                    ' The path keeps its trailing separator, so the file name can be appended
                     ' directly.
                     strOutPath = .FileName.Substring(0, intR + 1)
                     '完全なファイルパスMSG
@@ -828,7 +828,7 @@ Public Class FrmMT0585_変更
                     'ファイル指定なしの場合
                 Else
                     '指定されたファイルがそのファイルと一致するかチェック?
-                    intR = .FileName.LastIndexOf("\")
+                    intR = .FileName.LastIndexOf(System.IO.Path.DirectorySeparatorChar)
                     strOutFileName = .FileName.Substring(intR + 1)
                     If strOutFileName.ToUpper Like gobjCommDB.mstrCSV_Raed_Name.ToUpper Then
                         '良し

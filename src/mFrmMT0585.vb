@@ -1123,7 +1123,7 @@ Public Class mFrmMT0585
                 .mintCD = txt売変.Text
             End If
 
-            If gudt項目Data(8).intFlag = 0 Then
+            If gudt項目Data(5).intFlag = 0 Then
                 .mstrName = txt売変名.Text
             End If
 

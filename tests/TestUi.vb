@@ -116,12 +116,17 @@ Public Module TestUi
     ''' settings file for it, and opens the main window as My.Application does.
     ''' </summary>
     Public Function StartProgram(Optional ByVal lngStaff As Long = 1) As mFrmMT0585
+        For Each frmOld As Form In Application.OpenForms.OfType(Of mFrmMT0585).ToList()
+            frmOld.Close()
+        Next
         TestDir = IO.Path.Combine(IO.Path.GetTempPath(), "mt0585_" & Guid.NewGuid().ToString("N"))
         IO.Directory.CreateDirectory(TestDir)
         Dim strSrc As String = IO.Path.GetFullPath(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", ".."))
         Sql(IO.File.ReadAllText(IO.Path.Combine(strSrc, "src", "MT0585.sql")) & IO.File.ReadAllText(IO.Path.Combine(strSrc, "stubs", "sample.sql")), True)
 
+        ' The program reads INI beside the executable that runs it: here the test host.
         Dim strIni As String = IO.Path.Combine(Application.StartupPath, "INI")
+        IO.Directory.CreateDirectory(strIni)
         IO.File.Delete(IO.Path.Combine(strIni, "MT0585_予約売変CSV取込.xml"))
         Dim strSet As String = IO.File.ReadAllText(IO.Path.Combine(strSrc, "src", "INI", "初期設定.xml"), Text.Encoding.GetEncoding("Shift_JIS"))
         strSet = strSet.Replace("MT0585.db", IO.Path.Combine(TestDir, "test.db")).Replace(">.<", ">" & TestDir & "<").Replace("<Xml担当者>1<", "<Xml担当者>" & lngStaff & "<")

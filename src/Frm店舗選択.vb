@@ -1,8 +1,9 @@
 Imports System.Data.OracleClient
 
 ''' <summary>
-''' Store picker. One instance is shown again and again and keeps its ticks in mudtTENPO_SET
-''' between showings; OK stores the ticks, Cancel leaves them as they were.
+''' Store picker. One instance is shown again and again and keeps the ticked stores in
+''' mudtTENPO_SET(0 .. mintTenpo_Max - 1) between showings, so mintTenpo_Max is 0 while no store is
+''' chosen; OK stores the ticks, Cancel leaves them as they were.
 ''' </summary>
 Public Class Frm店舗選択
     Inherits Form
@@ -22,6 +23,7 @@ Public Class Frm店舗選択
     Public mintTenpo_Max As Integer
     Public mudtTENPO_SET() As udtTENPO_SET
     Public mblnOutFlag As Boolean
+    Private mudtList() As udtTENPO_SET
 
     Friend WithEvents clbTenpo As New CheckedListBox
     Friend WithEvents btnOK As New Button
@@ -42,8 +44,8 @@ Public Class Frm店舗選択
     End Sub
 
     ''' <summary>
-    ''' Each showing reloads the stores of the company up to mintTenpo_E; a store already in the
-    ''' list keeps its tick.
+    ''' Each showing reloads the stores of the company up to mintTenpo_E; a chosen store keeps its
+    ''' tick.
     ''' </summary>
     Private Sub Frm店舗選択_VisibleChanged(ByVal sender As Object, ByVal e As EventArgs) Handles Me.VisibleChanged
         If Not Visible Then Exit Sub
@@ -60,8 +62,7 @@ Public Class Frm店舗選択
             lst.Add(udt)
         Loop
         rdr.Close()
-        mudtTENPO_SET = lst.ToArray()
-        mintTenpo_Max = lst.Count
+        mudtList = lst.ToArray()
         clbTenpo.Items.Clear()
         For Each udt As udtTENPO_SET In lst
             clbTenpo.Items.Add(Format(udt.intCd, "0000") & " " & udt.strTNM, udt.blnTSEL)
@@ -71,18 +72,18 @@ Public Class Frm店舗選択
 
     ''' <summary>Clears every tick; works before the list was ever loaded.</summary>
     Public Sub subProc_Ｇ全解除()
-        For intI As Integer = 0 To mintTenpo_Max - 1
-            mudtTENPO_SET(intI).blnTSEL = False
-        Next
+        mintTenpo_Max = 0
         For intI As Integer = 0 To clbTenpo.Items.Count - 1
             clbTenpo.SetItemChecked(intI, False)
         Next
     End Sub
 
     Private Sub btnOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOK.Click
-        For intI As Integer = 0 To mintTenpo_Max - 1
-            mudtTENPO_SET(intI).blnTSEL = clbTenpo.GetItemChecked(intI)
+        For intI As Integer = 0 To mudtList.Length - 1
+            mudtList(intI).blnTSEL = clbTenpo.GetItemChecked(intI)
         Next
+        mudtTENPO_SET = Array.FindAll(mudtList, Function(udt) udt.blnTSEL)
+        mintTenpo_Max = mudtTENPO_SET.Length
         mblnOutFlag = True
         Close()
     End Sub

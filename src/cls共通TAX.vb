@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Tax conversion between a price without tax (mdecTAXOutData) and with tax (mdecTAXInData) at
-''' mintTAX percent, rounded to mintInKeta decimal places by mintInType: 0 truncate, 1 round half
-''' up, 2 round up.
+''' mintTAX percent. The tax amount is rounded to mintInKeta decimal places by mintInType: 0
+''' truncate, 1 round half up, 2 round up; so converting back gives the price converted.
 ''' </summary>
 Public Class cls共通TAX
     Public mdecTAXOutData As Decimal
@@ -11,11 +11,11 @@ Public Class cls共通TAX
     Public mintInKeta As Integer
 
     Public Sub subTAXIN()
-        mdecTAXInData = FncRound(mdecTAXOutData * (100 + mintTAX) / 100)
+        mdecTAXInData = mdecTAXOutData + FncRound(mdecTAXOutData * mintTAX / 100)
     End Sub
 
     Public Sub subTAXOut()
-        mdecTAXOutData = FncRound(mdecTAXInData * 100 / (100 + mintTAX))
+        mdecTAXOutData = mdecTAXInData - FncRound(mdecTAXInData * mintTAX / (100 + mintTAX))
     End Sub
 
     Private Function FncRound(ByVal decData As Decimal) As Decimal

@@ -234,8 +234,9 @@ Public Class mFrmMT0585
         Call subTANTO_Get(False)
         CntHP.mcntHP_NAME(8) = Format(glngIni担当者, "####0")
         ' The form cannot be used without a staff member. The lookup repeats, opening the picker
-        ' on each failure, until a code above zero is shown.
-        While CLng(CntHP.mcntHP_NAME(8)) <= 0
+        ' on each failure, until a staff member is accepted.
+        While mblnERR_On
+            CntHP.mcntHP_NAME(8) = Format(glngIni担当者, "####0")
             Call subTANTO_Get(False)
         End While
         CntHP.mcntHP_Disp()
@@ -1321,8 +1322,8 @@ Public Class mFrmMT0585
                             .mudtSYOHN(0).mintKAISYA = gintIni会社
                             .mudtSYOHN(0).mintTENPO = gudtBAIHN(intLine).mintTENPO
                             .mudtSYOHN(0).mlngCD = gudtBAIHN(intLine).mlngJAN
-                            If gudt項目Data(10).intFlag = 0 _
-                            Or gudt項目Data(11).intFlag = 0 Then
+                            If gudt項目Data(7).intFlag = 0 Or gudt項目Data(8).intFlag = 0 _
+                            Or gudt項目Data(9).intFlag = 0 Or gudt項目Data(10).intFlag = 0 Then
                                 If .fnc商品_get() = True Then
                                     If gudt項目Data(7).intFlag = 0 Then
                                         gudtBAIHN(intLine).mdecUkins = .mudtSYOHN(0).mdecUKINS
@@ -1942,12 +1943,12 @@ Public Class mFrmMT0585
                     ' 変更 is ticked. Entries with an error are skipped entirely.
                     If gblnInsert = True Then
                         If gudtBAIHN(intI).mblnNew = True Then
-                            Fnc実行処理_BAIHN_Main = Fnc実行処理_BAIHN_Sub(intI)
+                            If Fnc実行処理_BAIHN_Sub(intI) = False Then Fnc実行処理_BAIHN_Main = False
                         End If
                     End If
                     If gblnUpdate = True Then
                         If gudtBAIHN(intI).mblnNew = False Then
-                            Fnc実行処理_BAIHN_Main = Fnc実行処理_BAIHN_Sub(intI)
+                            If Fnc実行処理_BAIHN_Sub(intI) = False Then Fnc実行処理_BAIHN_Main = False
                         End If
                     End If
                     '----------------------------------

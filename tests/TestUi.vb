@@ -84,6 +84,11 @@ Public Module TestUi
                End Sub
     End Function
 
+    ''' <summary>Runs act on the dialog once this answer has returned, so the dialogs act opens get the next answers.</summary>
+    Public Function Later(ByVal act As Action(Of Form)) As Action(Of Form)
+        Return Sub(f) f.BeginInvoke(Sub() act(f))
+    End Function
+
     Public Function AllControls(ByVal ctl As Control) As IEnumerable(Of Control)
         Return ctl.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(AllControls(c)))
     End Function

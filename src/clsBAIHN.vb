@@ -40,14 +40,7 @@ Public Class clsBAIHN
     ''' <summary>Runs mstrSQL in mtrnOracle with the detail's values; False on failure.</summary>
     Public Function FncSQL_Write_Exec_NO() As Boolean
         With mudtM(0)
-            Dim cmd As OracleCommand = clsCommDB.FncCmd(mcnnMate, mstrSQL, "KAISYA", mintKaisya, "TENPO", mintTenpo, "CD", mintCd, "JAN", mlngJAN, "STRDATE", .intSTRDATE, "UKINS", .decUKINS, "DKINS", .decDKINS, "UKIN", .decUKIN, "DKIN", .decDKIN, "TNMTNO", mintTNMTNO, "PGMID", mstrPGMID)
-            cmd.Transaction = mtrnOracle
-            Try
-                cmd.ExecuteNonQuery()
-            Catch ex As Exception
-                Return False
-            End Try
+            Return clsCommDB.FncExec(mtrnOracle, clsCommDB.FncCmd(mcnnMate, mstrSQL, "KAISYA", mintKaisya, "TENPO", mintTenpo, "CD", mintCd, "JAN", mlngJAN, "STRDATE", .intSTRDATE, "UKINS", .decUKINS, "DKINS", .decDKINS, "UKIN", .decUKIN, "DKIN", .decDKIN, "TNMTNO", mintTNMTNO, "PGMID", mstrPGMID))
         End With
-        Return True
     End Function
 End Class

@@ -45,14 +45,7 @@ Public Class clsBAINM
     ''' <summary>Runs strSQL in mtrnOracle with the header's values; False on failure.</summary>
     Public Function FncSQL_Write_Exec_NO(ByVal strSQL As String) As Boolean
         With mudtBAINM(0)
-            Dim cmd As OracleCommand = clsCommDB.FncCmd(mcnnMate, strSQL, "KAISYA", mintKaisya, "TENPO", mintTenpo, "CD", mintCd, "NM", .mstrNM, "STRDATE", .mintSTRDATE, "TNMTNO", .mintTNMTNO, "PGMID", .mstrPGMID)
-            cmd.Transaction = mtrnOracle
-            Try
-                cmd.ExecuteNonQuery()
-            Catch ex As Exception
-                Return False
-            End Try
+            Return clsCommDB.FncExec(mtrnOracle, clsCommDB.FncCmd(mcnnMate, strSQL, "KAISYA", mintKaisya, "TENPO", mintTenpo, "CD", mintCd, "NM", .mstrNM, "STRDATE", .mintSTRDATE, "TNMTNO", .mintTNMTNO, "PGMID", .mstrPGMID))
         End With
-        Return True
     End Function
 End Class

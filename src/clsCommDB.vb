@@ -113,6 +113,17 @@ Public Class clsCommDB
         Return cmd
     End Function
 
+    ''' <summary>Runs cmd in trn; False when it fails.</summary>
+    Public Shared Function FncExec(ByVal trn As OracleTransaction, ByVal cmd As OracleCommand) As Boolean
+        cmd.Transaction = trn
+        Try
+            cmd.ExecuteNonQuery()
+        Catch ex As Exception
+            Return False
+        End Try
+        Return True
+    End Function
+
     ''' <summary>The first message from intFrom to intTo into mstrMsg_1; False when none is found.</summary>
     Public Function FncGET_MSG(ByVal intFrom As Integer, ByVal intTo As Integer) As Boolean
         Dim rdr As OracleDataReader = FncCmd(mcnnMate, "SELECT MSG FROM MSGMF WHERE CD BETWEEN :F AND :T ORDER BY CD", "F", intFrom, "T", intTo).ExecuteReader()

@@ -30,7 +30,7 @@ Public Class FrmMT0585_変更
 #Region "メンバー定数宣言"
     Private Const C_F読込 As Integer = 8
     Private Const C_F書出 As Integer = 9
-    Private Const C_F初期化 As Integer = 5
+    Private Const C_F初期化 As Integer = 10
     Private Const C_F中止 As Integer = 3
     Private Const C_F戻る As Integer = 1
     Private Const C_F確定 As Integer = 12
@@ -161,7 +161,7 @@ Public Class FrmMT0585_変更
 
         'ファンクションキーの状態を保持
         For i = 1 To 24
-            ' Snapshot of the panel's key states. sub処理開始 then changes keys 1, 3, 5, 8, 9 and 12
+            ' Snapshot of the panel's key states. sub処理開始 then changes keys 1, 3, 8, 9, 10 and 12
             ' and pushes the array back through subFkey_Function.
             Fkey(i) = CntFP.mcntFPintF_FUNC(i)
         Next
@@ -238,9 +238,8 @@ Public Class FrmMT0585_変更
         Dim blnRET As Boolean
         Select Case e
             Case C_F戻る        'Ｆ１('戻る 
-                ' Closing with F1 leaves the globals untouched and reports no change through
-                ' gblnSetFlag.
-                gblnSetFlag = False
+                ' Closing with F1 keeps gblnSetFlag as it is: True once F8 has loaded a file into
+                ' the globals, so the caller shows them.
                 Me.Close()
                 Exit Sub            'クリックイベント・・強制終了
             Case C_F中止        'Ｆ３　中止
@@ -345,14 +344,14 @@ Public Class FrmMT0585_変更
         If gblnRead_only = True Then
             Fkey(1) = True
             Fkey(3) = False
-            Fkey(5) = False
+            Fkey(10) = False
             Fkey(8) = False
             Fkey(9) = False
             Fkey(12) = False
         Else
             Fkey(1) = True
             Fkey(3) = True
-            Fkey(5) = True
+            Fkey(10) = True
             Fkey(8) = True
             Fkey(9) = True
             Fkey(12) = True
@@ -588,6 +587,10 @@ Public Class FrmMT0585_変更
                     '完全なファイルパスMSG
                     If strOutFileName.ToUpper Like gobjCommDB.mstrCSV_Write_Name.ToUpper Then
                         gobjCommDB.mstrCSV_Write_File_Name = strOutPath & strOutFileName  '保存対象ファイル名
+                        ' The dialog asked about the name as typed; a prefixed name is asked about here.
+                        If strOutPath & strOutFileName <> .FileName And System.IO.File.Exists(strOutPath & strOutFileName) Then
+                            If MsgBox(strOutFileName & " は既に存在します。" & vbCrLf & "上書きしますか？", MsgBoxStyle.OkCancel) = MsgBoxResult.Cancel Then intRET = 1
+                        End If
                     Else
 
                         MsgBox("商品ＣＳＶ取込定義ファイル以外 : " & strOutFileName & " が選択されました。")
@@ -863,6 +866,12 @@ Public Class FrmMT0585_変更
         ' When the file does not exist, nothing is loaded and True is still returned.
         If System.IO.File.Exists(mstrXml画面定義_File) Then
 
+            ' What the parse overwrites, put back if the file fails partway.
+            Dim udt項目Old() As udt項目Data = gudt項目Data.Clone()
+            Dim udt帳票Old() As udt帳票ヘッダー項目Data = gudt帳票ヘッダー項目Data.Clone()
+            Dim bln有効Old() As Boolean = gobjSyohn.mbln有効.Clone()
+            Dim strOld() As String = {gstrMT0585Title, gHeaderTitle, gstr種別, gstrPrinterNm}
+            Dim intOld() As Integer = {gint1LineFlag, gint2LineFlag, gintMax_colam}
             Dim streamReader As New System.IO.StreamReader(mstrXml画面定義_File, Shift_JIS)
 
             Try
@@ -876,8 +885,19 @@ Public Class FrmMT0585_変更
 
                 'コントロール表示
                 Call sub定義_Disp()
+                gblnSetFlag = True
 
             Catch ex As Exception
+                gudt項目Data = udt項目Old
+                gudt帳票ヘッダー項目Data = udt帳票Old
+                gobjSyohn.mbln有効 = bln有効Old
+                gstrMT0585Title = strOld(0)
+                gHeaderTitle = strOld(1)
+                gstr種別 = strOld(2)
+                gstrPrinterNm = strOld(3)
+                gint1LineFlag = intOld(0)
+                gint2LineFlag = intOld(1)
+                gintMax_colam = intOld(2)
 
                 With gobjCommDB
 

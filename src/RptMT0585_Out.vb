@@ -124,7 +124,8 @@ Public Class RptMT0585_Out
             Me.Detail.BackColor = System.Drawing.Color.White
         End If
 
-        i += 1
+        ' Only shown rows count, so they alternate.
+        If Me.Detail.Visible Then i += 1
     End Sub
 
 

@@ -133,6 +133,7 @@ Public Class mFrmMT0585
         Next
 
         Call subXml_画面定義_Read()
+        If Me.IsDisposed Then Exit Sub
 
         Call CntHP.mcntHP_Init()
         Call CntFP.mcntFP_Init()
@@ -1035,6 +1036,7 @@ Public Class mFrmMT0585
         Call subBAIHN_Table_get()
         '
         intI = 0
+        Try
         Do While stmReader.Peek <> -1
             '１行読み込む
             strWork = stmReader.ReadLine()
@@ -1075,7 +1077,9 @@ Public Class mFrmMT0585
             CntFP.mcntFPintPbar(1) = intR
             Call CntFP.cntsubFP_Disp(6)
         Loop
-        stmReader.Close()
+        Finally
+            stmReader.Close()
+        End Try
 
         lblOK_Co.Text = Format(gintOK_Co, "#,##0")
         lblNG_Co.Text = Format(gintNG_Co, "#,##0")
@@ -1175,7 +1179,7 @@ Public Class mFrmMT0585
             End If
         End With
 
-        If intj Mod 100 = 0 Then
+        If gintLine Mod 100 = 0 Then
             lblOK_Co.Text = Format(gintOK_Co, "#,##0")
             lblNG_Co.Text = Format(gintNG_Co, "#,##0")
             lblOK_Co.Refresh()

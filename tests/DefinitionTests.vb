@@ -11,7 +11,7 @@ Public Class DefinitionTests
                   Dim frm = StartProgram()
                   Dim aryRow() As String = Nothing, strName As String = Nothing, blnOpen As Boolean, blnName As Boolean
                   Reply(Sub(f)
-                            Press(f, 12) : Press(f, 5)
+                            Press(f, 12) : Press(f, 10)
                             aryRow = Rows() : strName = glblM(6).Text
                             blnOpen = f.Visible : blnName = Part(Of TextBox)(f, "txtName").Enabled
                             Press(f, 1)
@@ -30,16 +30,23 @@ Public Class DefinitionTests
         RunUi(Sub()
                   Dim frm = StartProgram()
                   Assert.False(Part(Of Button)(frm, "btnTenpo").Visible)
-                  Dim blnRestored As Boolean
+                  Dim blnRestored As Boolean, aryFocus As New List(Of Control)
                   Reply(Sub(f)
                             gChkT(2).Checked = False
                             Press(f, 3)
                             blnRestored = gChkT(2).Checked
+                            ' Up from a box without a row wraps to the last row, Down from the last row to row 2.
+                            f.ActiveControl = gChkT(5)
+                            For Each k In {Keys.Up, Keys.Down}
+                                CallPrivate(f, "FrmMT0585_変更_KeyDown", f, New KeyEventArgs(k))
+                                aryFocus.Add(f.ActiveControl)
+                            Next
                             gChkT(2).Checked = False : gChkT(3).Checked = False : gtxtC(11).Text = "12"
                             Press(f, 12)
                         End Sub)
                   Press(frm, 21)
                   Assert.True(blnRestored)
+                  Assert.Equal({gtxtC(11), gtxtC(2)}, aryFocus)
                   Assert.Equal({0, 0, 12}, {gudt項目Data(2).intFlag, gudt項目Data(3).intFlag, gintMax_colam})
                   Assert.True(Part(Of Button)(frm, "btnTenpo").Visible)
                   Assert.True(Part(Of TextBox)(frm, "txt売変").Enabled)
@@ -78,17 +85,17 @@ Public Class DefinitionTests
               End Sub)
     End Sub
 
-    ''' <summary>F9 書出 adds the MT0585_ prefix and writes Shift_JIS; F8 読込 of that file gives the same rows.</summary>
+    ''' <summary>F9 書出 adds the MT0585_ prefix and writes Shift_JIS; F8 読込 of that file gives the same rows, kept after F1.</summary>
     <Fact>
     Public Sub Editor_F9WritesAndF8LoadsSameRows()
         RunUi(Sub()
                   Dim frm = StartProgram()
                   Dim aryBefore() As String = Nothing, aryAfter() As String = Nothing, aryCleared() As String = Nothing
                   Reply(Later(Sub(f)
-                                  gChkT(11).Checked = False : gtxtC(10).Text = "15" : gchkM(6).Checked = False
+                                  gChkT(2).Checked = False : gChkT(11).Checked = False : gtxtC(10).Text = "15" : gchkM(6).Checked = False
                                   aryBefore = Rows()
                                   Press(f, 9)
-                                  Press(f, 5)
+                                  Press(f, 10)
                                   aryCleared = Rows()
                                   Press(f, 8)
                                   aryAfter = Rows()
@@ -106,30 +113,38 @@ Public Class DefinitionTests
                   Assert.Contains("encoding=""shift_jis""", strXml)
                   Assert.Contains("売価変更コード,0001,002,0001,", strXml)
                   Assert.Equal(15, gudt項目Data(10).intColam)
+                  ' Loaded, then F1: the main window follows the loaded definitions (the store picker shows).
+                  Assert.True(Part(Of Button)(frm, "btnTenpo").Visible)
               End Sub)
     End Sub
 
-    ''' <summary>F8 読込 refuses names outside MT0585_*.XML and reports a cancel.</summary>
+    ''' <summary>F8 読込 refuses names outside MT0585_*.XML, reports a cancel, and keeps the definitions when a file fails partway.</summary>
     <Fact>
-    Public Sub Editor_F8_RefusesOtherName_Cancel()
+    Public Sub Editor_F8_RefusesOtherName_Cancel_BadFileKeepsDefinitions()
         RunUi(Sub()
                   Dim frm = StartProgram()
                   Dim strOther = IO.Path.Combine(TestDir, "other.xml"), strMsg3 As String = Nothing, strMsg1 As String = Nothing
-                  IO.File.Copy(IO.Path.Combine(Application.StartupPath, "INI", "MT0585_予約売変CSV取込.xml"), strOther)
+                  Dim strBad = IO.Path.Combine(TestDir, "MT0585_bad.xml"), strDef = IO.Path.Combine(Application.StartupPath, "INI", "MT0585_予約売変CSV取込.xml")
+                  IO.File.Copy(strDef, strOther)
+                  ' The store line reads (no store column), the code line after it is cut short.
+                  IO.File.WriteAllText(strBad, IO.File.ReadAllText(strDef, Text.Encoding.GetEncoding("Shift_JIS")).Replace("店舗,0001", "店舗,0000").Replace("売価変更コード,0001,002,00001,001,0001,0003,,", "売価変更コード"), Text.Encoding.GetEncoding("Shift_JIS"))
                   Reply(Later(Sub(f)
                                   Dim fp = Part(Of cntFkeyPanel.cntFkeyPanel)(f, "CntFP")
                                   Press(f, 8) : strMsg3 = fp.mcntFPstrMsg
                                   Press(f, 8) : strMsg1 = fp.mcntFPstrMsg
-                                  Press(f, 1)
+                                  Press(f, 8)
                               End Sub))
                   Reply(ChooseFile(strOther))
                   Reply(Ok())
                   Reply(ChooseFile(Nothing))
+                  Reply(ChooseFile(strBad))
+                  Reply(Ok())
                   Press(frm, 21)
                   Application.DoEvents()
-                  Assert.Equal({"商品ＣＳＶ取込定義ファイル以外 : other.xml が選択されました。"}, Messages)
+                  Assert.Equal({"商品ＣＳＶ取込定義ファイル以外 : other.xml が選択されました。", "定義ファイルが読込めません。"}, Messages)
                   Assert.Equal("商品ＣＳＶ取込定義ファイル以外が、選択されました。", strMsg3)
                   Assert.Equal("処理を中止しました。", strMsg1)
+                  Assert.Equal({1, 1, 10}, {gudt項目Data(2).intFlag, gudt項目Data(3).intFlag, gintMax_colam})
               End Sub)
     End Sub
 

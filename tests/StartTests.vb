@@ -17,4 +17,15 @@ Public Class StartTests
                   Assert.Contains("<Xml担当者>2</Xml担当者>", strSet)
               End Sub)
     End Sub
+
+    ''' <summary>A definition file that can't be read: its message, then the window closes and the start stops there.</summary>
+    <Fact>
+    Public Sub Start_UnreadableDefinitionFile_MessageAndClose()
+        RunUi(Sub()
+                  Reply(Ok())
+                  Dim frm = StartProgram(strDef:="<XmlData>")
+                  Assert.Equal({"定義ファイルが読込めません。"}, Messages)
+                  Assert.True(frm.IsDisposed)
+              End Sub)
+    End Sub
 End Class

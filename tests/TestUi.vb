@@ -118,9 +118,10 @@ Public Module TestUi
 
     ''' <summary>
     ''' Sets the globals as a fresh start of the program has them, makes the sample database and a
-    ''' settings file for it, and opens the main window as My.Application does.
+    ''' settings file for it (strDef, when given, as the definition file), and opens the main window as
+    ''' My.Application does.
     ''' </summary>
-    Public Function StartProgram(Optional ByVal lngStaff As Long = 1) As mFrmMT0585
+    Public Function StartProgram(Optional ByVal lngStaff As Long = 1, Optional ByVal strDef As String = Nothing) As mFrmMT0585
         For Each frmOld As Form In Application.OpenForms.OfType(Of mFrmMT0585).ToList()
             frmOld.Close()
         Next
@@ -133,6 +134,7 @@ Public Module TestUi
         Dim strIni As String = IO.Path.Combine(Application.StartupPath, "INI")
         IO.Directory.CreateDirectory(strIni)
         IO.File.Delete(IO.Path.Combine(strIni, "MT0585_予約売変CSV取込.xml"))
+        If strDef IsNot Nothing Then IO.File.WriteAllText(IO.Path.Combine(strIni, "MT0585_予約売変CSV取込.xml"), strDef)
         Dim strSet As String = IO.File.ReadAllText(IO.Path.Combine(strSrc, "src", "INI", "初期設定.xml"), Text.Encoding.GetEncoding("Shift_JIS"))
         strSet = strSet.Replace("MT0585.db", IO.Path.Combine(TestDir, "test.db")).Replace(">.<", ">" & TestDir & "<").Replace("<Xml担当者>1<", "<Xml担当者>" & lngStaff & "<")
         IO.File.WriteAllText(IO.Path.Combine(strIni, "初期設定.xml"), strSet, Text.Encoding.GetEncoding("Shift_JIS"))

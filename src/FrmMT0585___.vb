@@ -588,7 +588,7 @@ Public Class FrmMT0585_変更
                     If strOutFileName.ToUpper Like gobjCommDB.mstrCSV_Write_Name.ToUpper Then
                         gobjCommDB.mstrCSV_Write_File_Name = strOutPath & strOutFileName  '保存対象ファイル名
                         ' The dialog asked about the name as typed; a prefixed name is asked about here.
-                        If strOutPath & strOutFileName <> .FileName And System.IO.File.Exists(strOutPath & strOutFileName) Then
+                        If gobjCommDB.mstrCSV_Write_File_Name <> .FileName And System.IO.File.Exists(gobjCommDB.mstrCSV_Write_File_Name) Then
                             If MsgBox(strOutFileName & " は既に存在します。" & vbCrLf & "上書きしますか？", MsgBoxStyle.OkCancel) = MsgBoxResult.Cancel Then intRET = 1
                         End If
                     Else

@@ -17,7 +17,7 @@ Public Class RptMT0585_Out
     Private mintTenpo As Integer
     Private mintInitFlag As Integer
 
-    Private Sub RptMT0580_Out_DataInitialize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.DataInitialize
+    Private Sub RptMT0585_Out_DataInitialize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.DataInitialize
         If gintIniTotalPage = 1 Then
             Label6.Left = 9.66
             Me.txtTotalPage.SummaryRunning = DataDynamics.ActiveReports.SummaryRunning.All
@@ -69,7 +69,7 @@ Public Class RptMT0585_Out
         gcntFP.mcntFPintPbar(0) = mintDataMax
     End Sub
 
-    Private Sub RptMT0580_Out2_FetchData(ByVal sender As System.Object, ByVal eArgs As DataDynamics.ActiveReports.ActiveReport.FetchEventArgs) Handles Me.FetchData
+    Private Sub RptMT0585_Out_FetchData(ByVal sender As System.Object, ByVal eArgs As DataDynamics.ActiveReports.ActiveReport.FetchEventArgs) Handles Me.FetchData
         ' Ends the fetch once every element has been read; an empty array ends on the first call.
         If mintI > mintDataMax - 1 Then
             eArgs.EOF = True

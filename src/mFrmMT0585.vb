@@ -582,7 +582,7 @@ Public Class mFrmMT0585
     ''' TENPO and CD form the primary key used by Rows.Find. NEW = 1 marks headers first seen in
     ''' this CSV; only those are inserted by Fnc実行処理_BAINM_Main.
     ''' </summary>
-    Private Sub SubDatatable_BAIHN()
+    Private Sub SubDataTable_BAINM()
         Dim acol(1) As DataColumn
         acol(0) = gdtbBAINM.Columns.Add("TENPO", GetType(System.Int32))
         acol(1) = gdtbBAINM.Columns.Add("CD", GetType(System.Int32))
@@ -597,7 +597,7 @@ Public Class mFrmMT0585
         gdtbBAINM.Columns("NEW").DefaultValue = 0
     End Sub
 
-    Private Sub subBAIHN_Table_get()
+    Private Sub subBAINM_Table_get()
         ' Reloaded on every read, so headers marked NEW by an earlier read are dropped before this
         ' file is checked.
         gdtbBAINM.Clear()
@@ -613,13 +613,13 @@ Public Class mFrmMT0585
     ''' and every entry for a header already in the database, takes the header's name and is flagged
     ''' 差異開始日付 if its start date differs. An entry that already has an error never creates a header.
     ''' </summary>
-    Private Function FncBAIHN_Check(ByVal gintLine As Integer) As Boolean
+    Private Function FncBAIHN_Check(ByVal intLine As Integer) As Boolean
         FncBAIHN_Check = True
 
         Dim dro As DataRow
         Dim drn As DataRow
         Dim aobj(1) As Object
-        With gudtBAIHN(gintLine)
+        With gudtBAIHN(intLine)
             aobj(0) = .mintTENPO
             aobj(1) = .mintCD
             ' The key array must follow the PrimaryKey column order, TENPO then CD.
@@ -1033,7 +1033,7 @@ Public Class mFrmMT0585
         CntFP.mcntFPintPbar(1) = 0
         Call CntFP.cntsubFP_Disp(6)
         '
-        Call subBAIHN_Table_get()
+        Call subBAINM_Table_get()
         '
         intI = 0
         Try
@@ -1095,14 +1095,14 @@ Public Class mFrmMT0585
         If gudt項目Data(2).intFlag = 1 Then
             gintLine = gintLine + 1
             ReDim Preserve gudtBAIHN(gintLine)
-            Call SubgobjBAIHN_New(gintLine)
+            Call SubgudtBAIHN_New(gintLine)
             FncCSV_Data_処理 = FncCSV_Data_処理_Go(strData)
         Else
             Dim Index As Integer
             For Index = 1 To gintTenpo_max
                 gintLine = gintLine + 1
                 ReDim Preserve gudtBAIHN(gintLine)
-                Call SubgobjBAIHN_New(gintLine)
+                Call SubgudtBAIHN_New(gintLine)
                 ' The store is set before the line is parsed so the product lookup in case 6 runs
                 ' against this store.
                 gudtBAIHN(gintLine).mintTENPO = gintTenpo(Index)
@@ -1207,8 +1207,8 @@ Public Class mFrmMT0585
         intByte = gudt項目Data(intXml).intByte
         '未入力ＣＨＥＣＫ
         If strData = Nothing Then
-            Call FncFncCSV_Data_Set(intLine, 90, "1")
-            Call FncFncCSV_Data_Set(intLine, 91, strName & "(No)")
+            Call FncCSV_Data_Set(intLine, 90, "1")
+            Call FncCSV_Data_Set(intLine, 91, strName & "(No)")
         Else
             '数値チェック
             If FncNumeric_check(strData, intNumeric) = True Then
@@ -1216,18 +1216,18 @@ Public Class mFrmMT0585
                 If FncZero_check(strData, intZero, intNumeric) = True Then
                     'バイトチェック
                     If FncByte_check(strData, intByte, intNumeric) = True Then
-                        Call FncFncCSV_Data_Set(intLine, intXml, strData)
+                        Call FncCSV_Data_Set(intLine, intXml, strData)
                     Else
-                        Call FncFncCSV_Data_Set(intLine, 90, "1")
-                        Call FncFncCSV_Data_Set(intLine, 91, strName & "(B)")
+                        Call FncCSV_Data_Set(intLine, 90, "1")
+                        Call FncCSV_Data_Set(intLine, 91, strName & "(B)")
                     End If
                 Else
-                    Call FncFncCSV_Data_Set(intLine, 90, "1")
-                    Call FncFncCSV_Data_Set(intLine, 91, strName & "(Z)")
+                    Call FncCSV_Data_Set(intLine, 90, "1")
+                    Call FncCSV_Data_Set(intLine, 91, strName & "(Z)")
                 End If
             Else
-                Call FncFncCSV_Data_Set(intLine, 90, "1")
-                Call FncFncCSV_Data_Set(intLine, 91, strName & "(N)")
+                Call FncCSV_Data_Set(intLine, 90, "1")
+                Call FncCSV_Data_Set(intLine, 91, strName & "(N)")
             End If
         End If
     End Function
@@ -1273,8 +1273,8 @@ Public Class mFrmMT0585
     ''' intXml 2 to 11 are the item numbers handled below. 90 marks the entry as an error and 91
     ''' appends text to its error list. For 90 and 91, intCheck stays 1 and the name stays empty.
     ''' </summary>
-    Private Function FncFncCSV_Data_Set(ByVal intLine As Integer, ByVal intXml As Integer, ByVal strData As String) As Boolean
-        FncFncCSV_Data_Set = True
+    Private Function FncCSV_Data_Set(ByVal intLine As Integer, ByVal intXml As Integer, ByVal strData As String) As Boolean
+        FncCSV_Data_Set = True
         Dim strName As String = ""
         Dim intCheck As Integer = 1
         If intXml < 90 Then
@@ -1452,7 +1452,7 @@ Public Class mFrmMT0585
     ''' text added later follows that space and a comma. Fields not set here, such as the JAN and
     ''' the delete flag, are zero because ReDim Preserve adds new elements with default values.
     ''' </summary>
-    Private Sub SubgobjBAIHN_New(ByVal intLine As Integer)
+    Private Sub SubgudtBAIHN_New(ByVal intLine As Integer)
         With gudtBAIHN(intLine)
             .mintCSVLine = gintCSVLine
             .mintKAISYA = 0
@@ -1658,7 +1658,7 @@ Public Class mFrmMT0585
     Private Sub SubDataTable_set()
         Call SubDataTable_Tenpo()
         Call SubDataTable_Tanto()
-        Call SubDatatable_BAIHN()
+        Call SubDataTable_BAINM()
     End Sub
     Private Sub SubDataTable_Tenpo()
         Dim acol(0) As DataColumn

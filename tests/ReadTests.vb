@@ -130,7 +130,7 @@ Public Class ReadTests
         RunUi(Sub()
                   Dim frm = StartProgram()
                   ReDim gudtBAIHN(1)
-                  CallPrivate(frm, "SubgobjBAIHN_New", 1)
+                  CallPrivate(frm, "SubgudtBAIHN_New", 1)
                   gudtBAIHN(1).mintTENPO = 1
                   CallPrivate(frm, "FncCSV_Data_Check_Main", 1, intItem, strData)
                   Assert.Equal({strErr, If(strErr = " ", "0", "1")}, {gudtBAIHN(1).mstrErr, gudtBAIHN(1).mintERR.ToString()})
@@ -143,12 +143,12 @@ Public Class ReadTests
         RunUi(Sub()
                   Dim frm = StartProgram()
                   Sql("INSERT INTO BAINM (KAISYA, TENPO, CD, NM, STRDATE) VALUES (1, 1, 5, '既存', 20300101)", True)
-                  CallPrivate(frm, "subBAIHN_Table_get")
+                  CallPrivate(frm, "subBAINM_Table_get")
                   Dim aryIn = {(1, 5, 20300101, 0), (1, 5, 20300102, 0), (2, 7, 20300101, 1), (2, 7, 20300301, 0), (2, 7, 20300101, 0)}
                   ReDim gudtBAIHN(5)
                   Dim lstOk As New List(Of Boolean)
                   For intI = 1 To 5
-                      CallPrivate(frm, "SubgobjBAIHN_New", intI)
+                      CallPrivate(frm, "SubgudtBAIHN_New", intI)
                       With gudtBAIHN(intI)
                           .mintTENPO = aryIn(intI - 1).Item1 : .mintCD = aryIn(intI - 1).Item2
                           .mintSDate = aryIn(intI - 1).Item3 : .mintERR = aryIn(intI - 1).Item4 : .mstrName = "新" & intI

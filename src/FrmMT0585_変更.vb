@@ -543,7 +543,6 @@ Public Class FrmMT0585_変更
     Private Function Fnc定義_write_File_Get() As Integer
         Dim intR As Integer
         Dim intRET As Integer = 0
-        Dim aryDummyFilename As String
         Dim strOutFileName As String
         Dim strOutPath As String
 
@@ -561,8 +560,6 @@ Public Class FrmMT0585_変更
                 .Filter = "ファイル(" + gobjCommDB.mstrCSV_Write_Name + ")|" & gobjCommDB.mstrCSV_Write_Name
             End If
             If .ShowDialog() = DialogResult.OK Then
-
-                aryDummyFilename = System.IO.Path.GetFileNameWithoutExtension(.FileName) '拡張子無しファイル名
 
                 If gobjCommDB.mstrCSV_Write_Name = Nothing Then
                     'ファイル指定なしの場合
@@ -633,8 +630,6 @@ Public Class FrmMT0585_変更
     ''' </summary>
     ''' <remarks></remarks>
     Private Sub SubXml書出し_Set()
-        Dim intMax_i As Integer = 74
-
         Dim str03 As String
         Dim str09 As String
 
@@ -674,14 +669,11 @@ Public Class FrmMT0585_変更
     End Sub
 
     Private Function Fnc文字列(ByVal strdata As String, ByVal intI As Integer) As String
-        Dim intByte As Integer
         Dim setSJIS As System.Text.Encoding
         Dim Buf() As Byte
         Dim reStr As String = ""
 
         setSJIS = System.Text.Encoding.GetEncoding("shift_jis")
-        intByte = setSJIS.GetByteCount(strdata)
-
         Buf = setSJIS.GetBytes(strdata)
         ' Pads to a fixed byte width by taking the first intI Shift_JIS bytes of an already
         ' space-padded string. For example, "ABC" plus 50 spaces is 53 bytes, and the first 50
@@ -804,7 +796,6 @@ Public Class FrmMT0585_変更
     Private Function fnc定義_Read_File_Get() As Integer
         Dim intR As Integer
         Dim intRET As Integer = 0
-        Dim aryDummyFilename As String
         Dim strOutFileName As String
         With gobjReadFD
             .Title = gobjCommDB.mstrCSV_Read_Title                      'ダイヤルタイトルの設定
@@ -826,7 +817,6 @@ Public Class FrmMT0585_変更
             .ReadOnlyChecked = True
 
             If .ShowDialog() = DialogResult.OK Then
-                aryDummyFilename = System.IO.Path.GetFileNameWithoutExtension(.FileName) '拡張子無しファイル名
                 If gobjCommDB.mstrCSV_Raed_Name = Nothing Then
                     'ファイル指定なしの場合
                 Else
@@ -982,26 +972,23 @@ Public Class FrmMT0585_変更
     ''' <remarks></remarks>
     Private Sub sub各項目定義変換処理(ByVal strData() As String, ByVal intI As Integer)
 
-        Dim i As Integer
-        i = intI
-
-        gudt項目Data(i).strName = strData(1).Trim
+        gudt項目Data(intI).strName = strData(1).Trim
         ' Option Strict Off converts the text fields implicitly, so "0001" becomes 1. Each line
         ' needs fields 1 to 7, or the indexing throws.
-        gudt項目Data(i).intFlag = strData(2)
+        gudt項目Data(intI).intFlag = strData(2)
         ' Any nonzero flag becomes True, so "0001" enables the item and "0000" disables it.
-        gobjSyohn.mbln有効(intI) = CBool(gudt項目Data(i).intFlag)             'BOOL型へ
-        gudt項目Data(i).intColam = strData(3)
-        gudt項目Data(i).intCheck = strData(4)
-        gudt項目Data(i).intNumeric = strData(5)
-        gudt項目Data(i).intZero = strData(6)
-        gudt項目Data(i).intByte = strData(7)
+        gobjSyohn.mbln有効(intI) = CBool(gudt項目Data(intI).intFlag)             'BOOL型へ
+        gudt項目Data(intI).intColam = strData(3)
+        gudt項目Data(intI).intCheck = strData(4)
+        gudt項目Data(intI).intNumeric = strData(5)
+        gudt項目Data(intI).intZero = strData(6)
+        gudt項目Data(intI).intByte = strData(7)
 
         ' Only items marked as used raise gintMax_colam. Unused items with large columns do not
         ' count.
-        If gudt項目Data(i).intFlag > 0 Then
-            If gudt項目Data(i).intColam > gintMax_colam Then
-                gintMax_colam = gudt項目Data(i).intColam
+        If gudt項目Data(intI).intFlag > 0 Then
+            If gudt項目Data(intI).intColam > gintMax_colam Then
+                gintMax_colam = gudt項目Data(intI).intColam
             End If
         End If
     End Sub
@@ -1016,39 +1003,37 @@ Public Class FrmMT0585_変更
     ''' <param name="intI"></param>
     ''' <remarks></remarks>
     Private Sub sub帳票ヘッダー項目定義変換処理(ByVal strData() As String, ByVal intI As Integer)
-        Dim i As Integer
-        i = intI
         ' The line must have at least 31 comma fields (indices 0 to 30), or the indexing throws.
-        gudt帳票ヘッダー項目Data(i).mstrHeaderNm1 = strData(1)
-        gudt帳票ヘッダー項目Data(i).mstrHeaderNm2 = strData(2)
-        gudt帳票ヘッダー項目Data(i).mstrHeaderNm3 = strData(3)
-        gudt帳票ヘッダー項目Data(i).mstrHeaderNm4 = strData(4)
-        gudt帳票ヘッダー項目Data(i).mstrHeaderNm5 = strData(5)
-        gudt帳票ヘッダー項目Data(i).mstrHeaderNm6 = strData(6)
-        gudt帳票ヘッダー項目Data(i).mstrHeaderNm7 = strData(7)
-        gudt帳票ヘッダー項目Data(i).mstrHeaderNm8 = strData(8)
-        gudt帳票ヘッダー項目Data(i).mstrHeaderNm9 = strData(9)
-        gudt帳票ヘッダー項目Data(i).mstrHeaderNm10 = strData(10)
-        gudt帳票ヘッダー項目Data(i).mstrHeaderNm11 = strData(11)
-        gudt帳票ヘッダー項目Data(i).mstrHeaderNm12 = strData(12)
-        gudt帳票ヘッダー項目Data(i).mstrHeaderNm13 = strData(13)
-        gudt帳票ヘッダー項目Data(i).mstrHeaderNm14 = strData(14)
-        gudt帳票ヘッダー項目Data(i).mstrHeaderNm15 = strData(15)
-        gudt帳票ヘッダー項目Data(i).mstrHeaderNm16 = strData(16)
-        gudt帳票ヘッダー項目Data(i).mstrHeaderNm17 = strData(17)
-        gudt帳票ヘッダー項目Data(i).mstrHeaderNm18 = strData(18)
-        gudt帳票ヘッダー項目Data(i).mstrHeaderNm19 = strData(19)
-        gudt帳票ヘッダー項目Data(i).mstrHeaderNm20 = strData(20)
-        gudt帳票ヘッダー項目Data(i).mstrHeaderNm21 = strData(21)
-        gudt帳票ヘッダー項目Data(i).mstrHeaderNm22 = strData(22)
-        gudt帳票ヘッダー項目Data(i).mstrHeaderNm23 = strData(23)
-        gudt帳票ヘッダー項目Data(i).mstrHeaderNm24 = strData(24)
-        gudt帳票ヘッダー項目Data(i).mstrHeaderNm25 = strData(25)
-        gudt帳票ヘッダー項目Data(i).mstrHeaderNm26 = strData(26)
-        gudt帳票ヘッダー項目Data(i).mstrHeaderNm27 = strData(27)
-        gudt帳票ヘッダー項目Data(i).mstrHeaderNm28 = strData(28)
-        gudt帳票ヘッダー項目Data(i).mstrHeaderNm29 = strData(29)
-        gudt帳票ヘッダー項目Data(i).mstrHeaderNm30 = strData(30)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm1 = strData(1)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm2 = strData(2)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm3 = strData(3)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm4 = strData(4)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm5 = strData(5)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm6 = strData(6)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm7 = strData(7)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm8 = strData(8)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm9 = strData(9)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm10 = strData(10)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm11 = strData(11)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm12 = strData(12)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm13 = strData(13)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm14 = strData(14)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm15 = strData(15)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm16 = strData(16)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm17 = strData(17)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm18 = strData(18)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm19 = strData(19)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm20 = strData(20)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm21 = strData(21)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm22 = strData(22)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm23 = strData(23)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm24 = strData(24)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm25 = strData(25)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm26 = strData(26)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm27 = strData(27)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm28 = strData(28)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm29 = strData(29)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm30 = strData(30)
 
     End Sub
 

@@ -75,26 +75,25 @@ Public Class RptMT0585_Out
             eArgs.EOF = True
             Exit Sub
         End If
-        Dim Index As Integer = mintI
 
         ' Element 0 and rows without an error are still fetched but hidden, so the progress count
         ' covers every element.
-        If mintI = 0 Or gudtBAIHN(Index).mintERR = 0 Then
+        If mintI = 0 Or gudtBAIHN(mintI).mintERR = 0 Then
             Me.Detail.Visible = False
         Else
             Me.Detail.Visible = True
-            Me.Fields("LINE").Value = Format(gudtBAIHN(Index).mintCSVLine, "#0")
-            Me.Fields("TENPO").Value = Format(gudtBAIHN(Index).mintTENPO, "#0")
-            Me.Fields("CD").Value = Format(gudtBAIHN(Index).mintCD, "#0")
+            Me.Fields("LINE").Value = Format(gudtBAIHN(mintI).mintCSVLine, "#0")
+            Me.Fields("TENPO").Value = Format(gudtBAIHN(mintI).mintTENPO, "#0")
+            Me.Fields("CD").Value = Format(gudtBAIHN(mintI).mintCD, "#0")
             ' Splits a yyyyMMdd integer into yyyy/MM/dd.
-            Me.Fields("SDATE").Value = Format(gudtBAIHN(Index).mintSDate, "0000/00/00")
-            Me.Fields("JAN").Value = Format(gudtBAIHN(Index).mlngJAN, "#0")
-            Me.Fields("NM").Value = gudtBAIHN(Index).mstrName
-            Me.Fields("UKINS").Value = Format(gudtBAIHN(Index).mdecUkins, "#,##0")
-            Me.Fields("DKINS").Value = Format(gudtBAIHN(Index).mdecDkins, "#,##0")
-            Me.Fields("UKIN").Value = Format(gudtBAIHN(Index).mdecUkin, "#,##0")
-            Me.Fields("DKIN").Value = Format(gudtBAIHN(Index).mdecDkin, "#,##0")
-            Me.Fields("ERR").Value = gudtBAIHN(Index).mstrErr
+            Me.Fields("SDATE").Value = Format(gudtBAIHN(mintI).mintSDate, "0000/00/00")
+            Me.Fields("JAN").Value = Format(gudtBAIHN(mintI).mlngJAN, "#0")
+            Me.Fields("NM").Value = gudtBAIHN(mintI).mstrName
+            Me.Fields("UKINS").Value = Format(gudtBAIHN(mintI).mdecUkins, "#,##0")
+            Me.Fields("DKINS").Value = Format(gudtBAIHN(mintI).mdecDkins, "#,##0")
+            Me.Fields("UKIN").Value = Format(gudtBAIHN(mintI).mdecUkin, "#,##0")
+            Me.Fields("DKIN").Value = Format(gudtBAIHN(mintI).mdecDkin, "#,##0")
+            Me.Fields("ERR").Value = gudtBAIHN(mintI).mstrErr
         End If
         mintI += 1
         ' Slot 0 holds the total set in DataInitialize; slot 1 is the count fetched so far.
@@ -136,18 +135,17 @@ Public Class RptMT0585_Out
     Private Sub SubHead_set()
 
         ' Only the first header record supplies the column captions.
-        Dim p As Integer = 0
-        Me.lblH01.Text = gudt帳票ヘッダー項目Data(p).mstrHeaderNm1
-        Me.lblH02.Text = gudt帳票ヘッダー項目Data(p).mstrHeaderNm2
-        Me.lblH03.Text = gudt帳票ヘッダー項目Data(p).mstrHeaderNm3
-        Me.lblH04.Text = gudt帳票ヘッダー項目Data(p).mstrHeaderNm4
-        Me.lblH05.Text = gudt帳票ヘッダー項目Data(p).mstrHeaderNm5
-        Me.lblH06.Text = gudt帳票ヘッダー項目Data(p).mstrHeaderNm6
-        Me.lblH07.Text = gudt帳票ヘッダー項目Data(p).mstrHeaderNm7
-        Me.lblH08.Text = gudt帳票ヘッダー項目Data(p).mstrHeaderNm8
-        Me.lblH09.Text = gudt帳票ヘッダー項目Data(p).mstrHeaderNm9
-        Me.lblH10.Text = gudt帳票ヘッダー項目Data(p).mstrHeaderNm10
-        Me.lblh11.Text = gudt帳票ヘッダー項目Data(p).mstrHeaderNm11
+        Me.lblH01.Text = gudt帳票ヘッダー項目Data(0).mstrHeaderNm1
+        Me.lblH02.Text = gudt帳票ヘッダー項目Data(0).mstrHeaderNm2
+        Me.lblH03.Text = gudt帳票ヘッダー項目Data(0).mstrHeaderNm3
+        Me.lblH04.Text = gudt帳票ヘッダー項目Data(0).mstrHeaderNm4
+        Me.lblH05.Text = gudt帳票ヘッダー項目Data(0).mstrHeaderNm5
+        Me.lblH06.Text = gudt帳票ヘッダー項目Data(0).mstrHeaderNm6
+        Me.lblH07.Text = gudt帳票ヘッダー項目Data(0).mstrHeaderNm7
+        Me.lblH08.Text = gudt帳票ヘッダー項目Data(0).mstrHeaderNm8
+        Me.lblH09.Text = gudt帳票ヘッダー項目Data(0).mstrHeaderNm9
+        Me.lblH10.Text = gudt帳票ヘッダー項目Data(0).mstrHeaderNm10
+        Me.lblh11.Text = gudt帳票ヘッダー項目Data(0).mstrHeaderNm11
     End Sub
 
 

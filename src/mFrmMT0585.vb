@@ -350,7 +350,6 @@ Public Class mFrmMT0585
                 Fkey(8) = False
                 Fkey(9) = False
                 Fkey(10) = True
-                Fkey(9) = False
                 Fkey(11) = False
                 Fkey(12) = False
                 Fkey(13) = False
@@ -660,7 +659,6 @@ Public Class mFrmMT0585
     ''' whole file is written.
     ''' </summary>
     Private Sub subＣＳＶ書出処理()
-        Dim strFile As String
         Dim intStatus As Integer
 
         If gobjCommDB.FncGET_MSG(26, 26) = True Then
@@ -680,7 +678,6 @@ Public Class mFrmMT0585
         gobjCommDB.mstrCSV_Write_Filter_Chk = ".CSV"
         '
         gobjCommDB.pfcCSV_Write_Main()
-        strFile = gobjCommDB.mstrCSV_Write_File_Name
         intStatus = gobjCommDB.mintCSV_Write_Status
         If intStatus = 0 Then
             If fncCSV_Write_Head() = True Then
@@ -1791,7 +1788,6 @@ Public Class mFrmMT0585
     ''' Returns the save dialog status; the caller opens the report only on 0.
     ''' </summary>
     Private Function subPDFFile_Out() As Integer
-        Dim strFile As String
         Dim intStatus As Integer
         '-----------------------------------------------
         gobjCommDB.mstrCSV_Write_Title = Replace(Replace(gHeaderTitle, "　", ""), " ", "") & "ＰＤＦ書出し"
@@ -1800,7 +1796,6 @@ Public Class mFrmMT0585
         gobjCommDB.mstrCSV_Write_Filter = "PDFファイル(*.pdf)|*.PDF"
         gobjCommDB.mstrCSV_Write_Filter_Chk = ".PDF"
         gobjCommDB.pfcCSV_Write_Main()
-        strFile = gobjCommDB.mstrCSV_Write_File_Name
         intStatus = gobjCommDB.mintCSV_Write_Status
         If intStatus = 0 Then
             If gobjCommDB.FncGET_MSG(29, 29) = True Then
@@ -1956,7 +1951,7 @@ Public Class mFrmMT0585
                         End If
                     End If
                     '----------------------------------
-                    If Int(gintBAITR_Co Mod 100) = 0 Then
+                    If gintBAITR_Co Mod 100 = 0 Then
                         lblBAIHN_Co.Text = Format(gintBAITR_Co, "#,##0")
                         lblBAIHN_Co.Refresh()
                     End If

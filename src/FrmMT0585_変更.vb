@@ -342,19 +342,19 @@ Public Class FrmMT0585_変更
         ' In read-only mode only F1 stays active. The other keys shown on the panel are switched
         ' off.
         If gblnRead_only = True Then
-            Fkey(1) = True
-            Fkey(3) = False
-            Fkey(10) = False
-            Fkey(8) = False
-            Fkey(9) = False
-            Fkey(12) = False
+            Fkey(C_F戻る) = True
+            Fkey(C_F中止) = False
+            Fkey(C_F初期化) = False
+            Fkey(C_F読込) = False
+            Fkey(C_F書出) = False
+            Fkey(C_F確定) = False
         Else
-            Fkey(1) = True
-            Fkey(3) = True
-            Fkey(10) = True
-            Fkey(8) = True
-            Fkey(9) = True
-            Fkey(12) = True
+            Fkey(C_F戻る) = True
+            Fkey(C_F中止) = True
+            Fkey(C_F初期化) = True
+            Fkey(C_F読込) = True
+            Fkey(C_F書出) = True
+            Fkey(C_F確定) = True
         End If
         subFkey_Function()
 

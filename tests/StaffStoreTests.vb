@@ -1,7 +1,4 @@
-''' <summary>
-''' Staff check at the start, staff change (Shift+F1) and the store selection 対象店舗 (issue: staff
-''' check, staff change and the store selection).
-''' </summary>
+''' <summary>Staff check at the start, staff change (Shift+F1) and the store selection 対象店舗.</summary>
 Public Class StaffStoreTests
     ''' <summary>Picks the staff code in the picker and presses OK; Nothing cancels.</summary>
     Private Shared Function Pick(ByVal strCD As String) As Action(Of Form)

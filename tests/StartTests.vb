@@ -1,4 +1,4 @@
-''' <summary>The start of the program and F1 終了 (issue: build file, start, common base).</summary>
+''' <summary>The start of the program and F1 終了.</summary>
 Public Class StartTests
     <Fact>
     Public Sub Start_ShowsHeaderAndKeys_F1SavesStaff()

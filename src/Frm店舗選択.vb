@@ -30,17 +30,8 @@ Public Class Frm店舗選択
     Friend WithEvents btnCancel As New Button
 
     Public Sub New()
-        Dim pnl As New Panel With {.Dock = DockStyle.Bottom, .Height = 40}
         clbTenpo.Dock = DockStyle.Fill : clbTenpo.CheckOnClick = True
-        btnOK.Text = "OK" : btnOK.SetBounds(140, 6, 90, 28)
-        btnCancel.Text = "キャンセル" : btnCancel.SetBounds(240, 6, 90, 28)
-        btnCancel.DialogResult = System.Windows.Forms.DialogResult.Cancel
-        pnl.Controls.AddRange(New Control() {btnOK, btnCancel})
-        Controls.Add(clbTenpo) : Controls.Add(pnl)
-        AcceptButton = btnOK : CancelButton = btnCancel
-        ClientSize = New Size(350, 450)
-        StartPosition = FormStartPosition.CenterParent
-        MinimizeBox = False : MaximizeBox = False : ShowInTaskbar = False
+        subPicker_Layout(Me, clbTenpo, btnOK, btnCancel)
     End Sub
 
     ''' <summary>

@@ -28,21 +28,12 @@ Namespace frmMASTER_GET
         Friend WithEvents btnCancel As New Button
 
         Public Sub New()
-            Dim pnl As New Panel With {.Dock = DockStyle.Bottom, .Height = 40}
             With lvwMaster
                 .Dock = DockStyle.Fill : .View = View.Details : .FullRowSelect = True
                 .MultiSelect = False : .HideSelection = False
                 .Columns.Add("コード", 80) : .Columns.Add("名称", 240)
             End With
-            btnOK.Text = "OK" : btnOK.SetBounds(140, 6, 90, 28)
-            btnCancel.Text = "キャンセル" : btnCancel.SetBounds(240, 6, 90, 28)
-            btnCancel.DialogResult = System.Windows.Forms.DialogResult.Cancel
-            pnl.Controls.AddRange(New Control() {btnOK, btnCancel})
-            Controls.Add(lvwMaster) : Controls.Add(pnl)
-            AcceptButton = btnOK : CancelButton = btnCancel
-            ClientSize = New Size(350, 450)
-            StartPosition = FormStartPosition.CenterParent
-            MinimizeBox = False : MaximizeBox = False : ShowInTaskbar = False
+            subPicker_Layout(Me, lvwMaster, btnOK, btnCancel)
         End Sub
 
         ''' <summary>

@@ -150,4 +150,18 @@ Public Module modMT0585
     Public gobjReadFD As OpenFileDialog
     Public gobjWriteFD As SaveFileDialog
     Public gcntFP As cntFkeyPanel.cntFkeyPanel
+
+    ''' <summary>The frame of the picker dialogs: lst fills the form, OK and Cancel sit in a panel below it.</summary>
+    Public Sub subPicker_Layout(ByVal frm As Form, ByVal lst As Control, ByVal btnOK As Button, ByVal btnCancel As Button)
+        Dim pnl As New Panel With {.Dock = DockStyle.Bottom, .Height = 40}
+        btnOK.Text = "OK" : btnOK.SetBounds(140, 6, 90, 28)
+        btnCancel.Text = "キャンセル" : btnCancel.SetBounds(240, 6, 90, 28)
+        btnCancel.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        pnl.Controls.AddRange(New Control() {btnOK, btnCancel})
+        frm.Controls.Add(lst) : frm.Controls.Add(pnl)
+        frm.AcceptButton = btnOK : frm.CancelButton = btnCancel
+        frm.ClientSize = New Size(350, 450)
+        frm.StartPosition = FormStartPosition.CenterParent
+        frm.MinimizeBox = False : frm.MaximizeBox = False : frm.ShowInTaskbar = False
+    End Sub
 End Module
